@@ -19,7 +19,7 @@ Partial Class Form1
         ' calls Abort.
         Try
             'Get the root file directory of the program
-            RootFileDirectory = System.IO.Directory.GetCurrentDirectory & "\"
+            RootFileDirectory = System.IO.Directory.GetCurrentDirectory & System.IO.Path.DirectorySeparatorChar
             'Put the icon on the top bar
             Me.Icon = New Icon(RootFileDirectory & "Poker.ico")
             'Load the background picture of the board

@@ -97,4 +97,33 @@ Module Various_Functions
         Return AddDis
     End Function
 
+    ''' <summary>
+    ''' The Players.dat encoding, so the file does not read as plain text. Each character of
+    ''' FileCharacters (the printable ones but the double quote) moves FileShift places round
+    ''' them; any other character stays. The length and every position stay, so the quotes that
+    ''' WriteLine puts round a line come back as quotes, and none are written inside it.
+    ''' </summary>
+    Private Const FileCharacters As String = " !#$%&'()*+,-./0123456789:;<=>?@ABCDEFGHIJKLMNOPQRSTUVWXYZ[\]^_`abcdefghijklmnopqrstuvwxyz{|}~"
+    Private Const FileShift As Integer = 13
+
+    Public Function EncryptString(ByVal PlainText As String) As String
+        Return ShiftString(PlainText, FileShift)
+    End Function
+
+    Public Function DecryptString(ByVal CipherText As String) As String
+        Return ShiftString(CipherText, FileCharacters.Length - FileShift)
+    End Function
+
+    Private Function ShiftString(ByVal Text As String, ByVal Shift As Integer) As String
+        Dim Shifted As Char() = Text.ToCharArray()
+        Dim i, Place As Integer
+        For i = 0 To Shifted.Length - 1
+            Place = FileCharacters.IndexOf(Shifted(i))
+            If Place >= 0 Then
+                Shifted(i) = FileCharacters.Chars((Place + Shift) Mod FileCharacters.Length)
+            End If
+        Next
+        Return New String(Shifted)
+    End Function
+
 End Module
