@@ -837,8 +837,9 @@ Partial Class Form1
 
     ''' <summary>
     ''' Order matters. Initialise sets RootFileDirectory, and CheckLicence sets PlayersFileName and
-    ''' AccessNo. ReadPlayersFile fills PlayersLadder, and only then may UpdateLicence rewrite
-    ''' Players.dat from it; run earlier, it would write an empty player list.
+    ''' AccessNo. ReadPlayersFile fills PlayersLadder, and only then may the Licence reminder of an
+    ''' unregistered copy (whose Submit rewrites Players.dat) and UpdateLicence rewrite Players.dat
+    ''' from it; run earlier, they would write an empty player list.
     ''' </summary>
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'Initialise
@@ -852,6 +853,15 @@ Partial Class Form1
 
         'Sort and print depending on the sort setting
         SortPrintLadder(TableValue)
+
+        'Remind an unregistered user of the licence before the main window opens.
+        If Not ValidLicence Then
+            Dim Reminder As New Licence
+            Reminder.ShowDialog()
+            If ValidLicence Then
+                Me.Key.Visible = False
+            End If
+        End If
 
         'Check if the program is a registred version
         'If not add 1 to the credential number
