@@ -55,6 +55,8 @@ Module Various_Functions
             AbortMessage = ErrorMessage
             Dim AbortFormPresent As New AbortForm
             AbortFormPresent.ShowDialog()
+            ' The window's close box ends the program too, not only its Finished button.
+            End
         Catch
             MsgBox("A system file is either missing or corrupted. The Poker Performance is having to stop.")
             End

@@ -1,7 +1,8 @@
 ''' <summary>
 ''' Each test starts Form1 as the program does, in a temporary copy of the program's folder, and
 ''' clicks its buttons. A timer reads and closes every window that opens over it (the licence
-''' reminder, MsgBox, Help, Abort), as a user would; it never enters a valid key nor ends the program.
+''' reminder, MsgBox, Help), as a user would; it never enters a valid key nor ends the program. The
+''' Abort window ends the program, so its test runs this assembly as a program of its own.
 ''' </summary>
 <TestFixture>
 Public Class JobTests
@@ -57,9 +58,6 @@ Public Class JobTests
             ElseIf TypeOf Window Is HelpForm Then
                 Shown.Add(DirectCast(Window, HelpForm).HelpDocument.Text)
                 DirectCast(Window, HelpForm).Finished.PerformClick()
-            ElseIf TypeOf Window Is AbortForm Then
-                Shown.Add(DirectCast(Window, AbortForm).Message.Text)
-                Window.Close()
             Else
                 ' A MsgBox keeps its text in a field of its own form.
                 Shown.Add(String.Join("|", From Field In Window.GetType().GetFields(BindingFlags.Instance Or BindingFlags.NonPublic)
@@ -285,11 +283,33 @@ Public Class JobTests
     End Sub
 
     <Test>
-    Public Sub MissingPictureOpensTheAbortWindow()
-        WritePlayers("1")
-        File.Delete("Ace.jpg")
-        Start()
-        Assert.That(Shown(0), [Is].EqualTo("A system file is either missing or corrupted."))
+    Public Sub MissingPlayersFileOpensTheAbortWindowWhichEndsTheProgram()
+        File.Delete("Players.dat")
+        Using Child As Process = Process.Start(New ProcessStartInfo("mono", """" & GetType(JobTests).Assembly.Location & """") With {
+                                                   .UseShellExecute = False, .RedirectStandardOutput = True})
+            Assert.That(Child.WaitForExit(60000), [Is].True)
+            Assert.That(Child.StandardOutput.ReadToEnd(), [Is].EqualTo("A system file is either missing or corrupted." & Environment.NewLine))
+        End Using
+        Assert.That(File.Exists("Players.dat"), [Is].False)
     End Sub
 
 End Class
+
+''' <summary>
+''' The program that the Abort window's test runs: Form1 started as the program does, each window
+''' over it closed as by its close box, and each Abort message written out.
+''' </summary>
+Module AbortProgram
+    Sub Main()
+        Dim Closer As New Timer With {.Interval = 50}
+        AddHandler Closer.Tick, Sub()
+                                    For Each Window As Form In Application.OpenForms.Cast(Of Form).Where(Function(Open) Not TypeOf Open Is Form1).ToArray()
+                                        If TypeOf Window Is AbortForm Then Console.WriteLine(DirectCast(Window, AbortForm).Message.Text)
+                                        Window.Close()
+                                    Next
+                                End Sub
+        Closer.Start()
+        Dim Program As New Form1
+        Program.Show()
+    End Sub
+End Module
