@@ -978,12 +978,13 @@ BuyInRec:
             If ValueUnit <> "1st place" Then
                 GoTo Input
             End If
-            ' The name runs from two characters past the first "-" up to the next "-". For "1st
-            ' place - Name - x" this gives "Name " with its trailing space. The seat lines must
-            ' yield exactly the same text, because names are matched by plain equality.
+            ' The name runs from two characters past the first "-" up to the next "- ", so a
+            ' hyphen inside a name stays. For "1st place - Name - x" this gives "Name " with its
+            ' trailing space. The seat lines must yield exactly the same text, because names are
+            ' matched by plain equality.
             idx = Record.IndexOf("-")
             Record = Record.Remove(0, idx + 2)
-            idx = Record.IndexOf("-")
+            idx = Record.IndexOf("- ")
             FirstPlayer = Record.Remove(idx, Record.Length - idx)
 
             'Find the next player
@@ -996,7 +997,7 @@ BuyInRec:
             'Get the second players name
             idx = Record.IndexOf("-")
             Record = Record.Remove(0, idx + 2)
-            idx = Record.IndexOf("-")
+            idx = Record.IndexOf("- ")
             SecondPlayer = Record.Remove(idx, Record.Length - idx)
 
             'Find the next player
@@ -1009,7 +1010,7 @@ BuyInRec:
             'Get the third players name
             idx = Record.IndexOf("-")
             Record = Record.Remove(0, idx + 2)
-            idx = Record.IndexOf("-")
+            idx = Record.IndexOf("- ")
             ThirdPlayer = Record.Remove(idx, Record.Length - idx)
 
             'Find the next player

@@ -81,11 +81,11 @@ Public Class JobTests
         Return File.ReadAllLines("Players.dat").Select(Function(Line) DecryptString(Line).Trim(""""c)).ToArray()
     End Function
 
-    ''' <summary>Amy, Bob and Cat place first to third; Amy to Hal take the seats.</summary>
+    ''' <summary>Amy, Bob and Cat-Ann place first to third; Amy to Hal take the seats.</summary>
     Private Sub WriteGame(ByVal BuyIn As String, Optional ByVal Seats As Integer = 8)
         Dim Lines As New List(Of String) From {"Tournament 1 summary", "Buy-In: $" & BuyIn, "8 players",
-            "1st place - Amy - won", "2nd place - Bob - won", "3rd place - Cat - won"}
-        Dim Names() As String = {"Amy", "Bob", "Cat", "Dan", "Eve", "Fay", "Gus", "Hal"}
+            "1st place - Amy - won", "2nd place - Bob - won", "3rd place - Cat-Ann - won"}
+        Dim Names() As String = {"Amy", "Bob", "Cat-Ann", "Dan", "Eve", "Fay", "Gus", "Hal"}
         For Seat As Integer = 1 To Seats
             Lines.Add("Seat " & Seat & ": " & Names(Seat - 1) & " (1500)")
         Next
@@ -182,7 +182,7 @@ Public Class JobTests
         Assert.That(Players(3), [Is].EqualTo("Bob ,1,0,1,0," & NoGames & NoGames & NoGames))
         Assert.That(Players, Has.Length.EqualTo(10).And.Contains("Hal ,1,0,0,0," & NoGames & NoGames & NoGames))
         Assert.That(File.Exists("poker.txt"), [Is].False)
-        Assert.That(Ladder().Take(3), [Is].EqualTo({"0 0 1 2 40 Amy", "0 1 0 1 24 Bob", "1 0 0 1 16 Cat"}))
+        Assert.That(Ladder().Take(3), [Is].EqualTo({"0 0 1 2 40 Amy", "0 1 0 1 24 Bob", "1 0 0 1 16 Cat-Ann"}))
         Assert.That(Shown, Has.Count.EqualTo(1))
     End Sub
 
