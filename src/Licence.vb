@@ -42,7 +42,7 @@ Public Class Licence
             Else
                 Dim TextForAccess As String
                 Dim AccessString As String
-                If AccessNo = 11 Or AccessNo = 12 Or AccessNo = 13 Then
+                If AccessNo Mod 100 = 11 Or AccessNo Mod 100 = 12 Or AccessNo Mod 100 = 13 Then
                     AccessString = "th"
                 Else
                     AccessString = Convert.ToString(AccessNo)

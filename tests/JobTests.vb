@@ -124,7 +124,7 @@ Public Class JobTests
         Closer.Stop()
         RootFileDirectory = Folder & Path.DirectorySeparatorChar
         LicenceButtonPressed = False
-        For Each Ordinal As String In {"2nd", "3rd", "4th", "11th", "12th", "13th", "21st", "22nd"}
+        For Each Ordinal As String In {"2nd", "3rd", "4th", "11th", "12th", "13th", "21st", "22nd", "111th"}
             AccessNo = CInt(Val(Ordinal))
             Using Reminder As New Licence
                 Reminder.Show()
