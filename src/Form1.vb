@@ -625,7 +625,7 @@ Partial Class Form1
             Dim pos, y As Integer
             i = 0
             'Dimension the permanent Players Ladder Array including allowance for 8 potential new players.
-            ReDim PlayersLadder(NoOfPlayers + 8 - 1)
+            ReDim PlayersLadder(NoOfPlayers + NewPlayers - 1)
             FileOpen(1, PlayersFileName, OpenMode.Input)
             'Throw away the header line
             Record = DecryptString(LineInput(1))
@@ -771,21 +771,21 @@ Partial Class Form1
             ' pool of eight buy-ins split 50/30/20, written as 4 times half, 30% or 20% of the
             ' buy-in. At the $10 table a first is 4 x 10 = 40, a second 24 and a third 16, and 40
             ' + 24 + 16 = 80 = 8 x 10. Two firsts and one third give 2 x 40 + 16 = 96.
-            PlayersLadder(m).TableValue1.DollarsWon = CInt(CDbl(PlayersLadder(m).TableValue1.No1) * 4 * 10)
-            PlayersLadder(m).TableValue1.DollarsWon = CInt(CDbl(PlayersLadder(m).TableValue1.No2) * 4 * 6 + PlayersLadder(m).TableValue1.DollarsWon)
-            PlayersLadder(m).TableValue1.DollarsWon = CInt(CDbl(PlayersLadder(m).TableValue1.No3) * 4 * 4 + PlayersLadder(m).TableValue1.DollarsWon)
-            PlayersLadder(m).TableValue2.DollarsWon = CInt(CDbl(PlayersLadder(m).TableValue2.No1) * 4 * 30)
-            PlayersLadder(m).TableValue2.DollarsWon = CInt(CDbl(PlayersLadder(m).TableValue2.No2) * 4 * 18 + PlayersLadder(m).TableValue2.DollarsWon)
-            PlayersLadder(m).TableValue2.DollarsWon = CInt(CDbl(PlayersLadder(m).TableValue2.No3) * 4 * 12 + PlayersLadder(m).TableValue2.DollarsWon)
-            PlayersLadder(m).TableValue3.DollarsWon = CInt(CDbl(PlayersLadder(m).TableValue3.No1) * 4 * 50)
-            PlayersLadder(m).TableValue3.DollarsWon = CInt(CDbl(PlayersLadder(m).TableValue3.No2) * 4 * 30 + PlayersLadder(m).TableValue3.DollarsWon)
-            PlayersLadder(m).TableValue3.DollarsWon = CInt(CDbl(PlayersLadder(m).TableValue3.No3) * 4 * 20 + PlayersLadder(m).TableValue3.DollarsWon)
+            PlayersLadder(m).TableValue1.DollarsWon = PlayersLadder(m).TableValue1.No1 * 4 * TableDollar1
+            PlayersLadder(m).TableValue1.DollarsWon = PlayersLadder(m).TableValue1.No2 * 4 * 6 + PlayersLadder(m).TableValue1.DollarsWon
+            PlayersLadder(m).TableValue1.DollarsWon = PlayersLadder(m).TableValue1.No3 * 4 * 4 + PlayersLadder(m).TableValue1.DollarsWon
+            PlayersLadder(m).TableValue2.DollarsWon = PlayersLadder(m).TableValue2.No1 * 4 * TableDollar2
+            PlayersLadder(m).TableValue2.DollarsWon = PlayersLadder(m).TableValue2.No2 * 4 * 18 + PlayersLadder(m).TableValue2.DollarsWon
+            PlayersLadder(m).TableValue2.DollarsWon = PlayersLadder(m).TableValue2.No3 * 4 * 12 + PlayersLadder(m).TableValue2.DollarsWon
+            PlayersLadder(m).TableValue3.DollarsWon = PlayersLadder(m).TableValue3.No1 * 4 * TableDollar3
+            PlayersLadder(m).TableValue3.DollarsWon = PlayersLadder(m).TableValue3.No2 * 4 * 30 + PlayersLadder(m).TableValue3.DollarsWon
+            PlayersLadder(m).TableValue3.DollarsWon = PlayersLadder(m).TableValue3.No3 * 4 * 20 + PlayersLadder(m).TableValue3.DollarsWon
             ' Table 4 is priced as a $100 buy-in: first 400, second 240, third 160.
             ' UpdateLadder_Click files every buy-in other than 10, 30 and 50 under table 4, and
             ' all of them earn at these rates.
-            PlayersLadder(m).TableValue4.DollarsWon = CInt(CDbl(PlayersLadder(m).TableValue4.No1) * 4 * 100)
-            PlayersLadder(m).TableValue4.DollarsWon = CInt(CDbl(PlayersLadder(m).TableValue4.No2) * 4 * 60 + PlayersLadder(m).TableValue4.DollarsWon)
-            PlayersLadder(m).TableValue4.DollarsWon = CInt(CDbl(PlayersLadder(m).TableValue4.No3) * 4 * 40 + PlayersLadder(m).TableValue4.DollarsWon)
+            PlayersLadder(m).TableValue4.DollarsWon = PlayersLadder(m).TableValue4.No1 * 4 * TableDollar4
+            PlayersLadder(m).TableValue4.DollarsWon = PlayersLadder(m).TableValue4.No2 * 4 * 60 + PlayersLadder(m).TableValue4.DollarsWon
+            PlayersLadder(m).TableValue4.DollarsWon = PlayersLadder(m).TableValue4.No3 * 4 * 40 + PlayersLadder(m).TableValue4.DollarsWon
             ' The all-tables totals exist only in memory. They are rebuilt from the four tables on
             ' every read and never written to Players.dat, so a change to a table's counts shows
             ' here only after ReadPlayersFile runs again.
@@ -951,12 +951,12 @@ Partial Class Form1
             BuyInValue = CInt(Record.Remove(0, idx + 1))
             ' Only 10, 30 and 50 have their own table; any other buy-in, such as 20, goes to table
             ' 4.
-            If BuyInValue = 10 Then
+            If BuyInValue = TableDollar1 Then
                 TableValue = 1
                 GoTo BuyInRec
-            ElseIf BuyInValue = 30 Then
+            ElseIf BuyInValue = TableDollar2 Then
                 TableValue = 2
-            ElseIf BuyInValue = 50 Then
+            ElseIf BuyInValue = TableDollar3 Then
                 TableValue = 3
             Else
                 TableValue = 4
@@ -1105,11 +1105,11 @@ BuyInRec:
                 For x = 0 To NoOfPlayers - 1
                     If PlayersLadder(x).Name = Seat1 Then
                         Seat1Boolean = False
-                        If BuyInValue = 10 Then
+                        If BuyInValue = TableDollar1 Then
                             PlayersLadder(x).TableValue1.Played = PlayersLadder(x).TableValue1.Played + 1
-                        ElseIf BuyInValue = 30 Then
+                        ElseIf BuyInValue = TableDollar2 Then
                             PlayersLadder(x).TableValue2.Played = PlayersLadder(x).TableValue2.Played + 1
-                        ElseIf BuyInValue = 50 Then
+                        ElseIf BuyInValue = TableDollar3 Then
                             PlayersLadder(x).TableValue3.Played = PlayersLadder(x).TableValue3.Played + 1
                         Else
                             PlayersLadder(x).TableValue4.Played = PlayersLadder(x).TableValue4.Played + 1
@@ -1117,11 +1117,11 @@ BuyInRec:
                     End If
                     If PlayersLadder(x).Name = Seat2 Then
                         Seat2Boolean = False
-                        If BuyInValue = 10 Then
+                        If BuyInValue = TableDollar1 Then
                             PlayersLadder(x).TableValue1.Played = PlayersLadder(x).TableValue1.Played + 1
-                        ElseIf BuyInValue = 30 Then
+                        ElseIf BuyInValue = TableDollar2 Then
                             PlayersLadder(x).TableValue2.Played = PlayersLadder(x).TableValue2.Played + 1
-                        ElseIf BuyInValue = 50 Then
+                        ElseIf BuyInValue = TableDollar3 Then
                             PlayersLadder(x).TableValue3.Played = PlayersLadder(x).TableValue3.Played + 1
                         Else
                             PlayersLadder(x).TableValue4.Played = PlayersLadder(x).TableValue4.Played + 1
@@ -1129,11 +1129,11 @@ BuyInRec:
                     End If
                     If PlayersLadder(x).Name = Seat3 Then
                         Seat3Boolean = False
-                        If BuyInValue = 10 Then
+                        If BuyInValue = TableDollar1 Then
                             PlayersLadder(x).TableValue1.Played = PlayersLadder(x).TableValue1.Played + 1
-                        ElseIf BuyInValue = 30 Then
+                        ElseIf BuyInValue = TableDollar2 Then
                             PlayersLadder(x).TableValue2.Played = PlayersLadder(x).TableValue2.Played + 1
-                        ElseIf BuyInValue = 50 Then
+                        ElseIf BuyInValue = TableDollar3 Then
                             PlayersLadder(x).TableValue3.Played = PlayersLadder(x).TableValue3.Played + 1
                         Else
                             PlayersLadder(x).TableValue4.Played = PlayersLadder(x).TableValue4.Played + 1
@@ -1141,11 +1141,11 @@ BuyInRec:
                     End If
                     If PlayersLadder(x).Name = Seat4 Then
                         Seat4Boolean = False
-                        If BuyInValue = 10 Then
+                        If BuyInValue = TableDollar1 Then
                             PlayersLadder(x).TableValue1.Played = PlayersLadder(x).TableValue1.Played + 1
-                        ElseIf BuyInValue = 30 Then
+                        ElseIf BuyInValue = TableDollar2 Then
                             PlayersLadder(x).TableValue2.Played = PlayersLadder(x).TableValue2.Played + 1
-                        ElseIf BuyInValue = 50 Then
+                        ElseIf BuyInValue = TableDollar3 Then
                             PlayersLadder(x).TableValue3.Played = PlayersLadder(x).TableValue3.Played + 1
                         Else
                             PlayersLadder(x).TableValue4.Played = PlayersLadder(x).TableValue4.Played + 1
@@ -1153,11 +1153,11 @@ BuyInRec:
                     End If
                     If PlayersLadder(x).Name = Seat5 Then
                         Seat5Boolean = False
-                        If BuyInValue = 10 Then
+                        If BuyInValue = TableDollar1 Then
                             PlayersLadder(x).TableValue1.Played = PlayersLadder(x).TableValue1.Played + 1
-                        ElseIf BuyInValue = 30 Then
+                        ElseIf BuyInValue = TableDollar2 Then
                             PlayersLadder(x).TableValue2.Played = PlayersLadder(x).TableValue2.Played + 1
-                        ElseIf BuyInValue = 50 Then
+                        ElseIf BuyInValue = TableDollar3 Then
                             PlayersLadder(x).TableValue3.Played = PlayersLadder(x).TableValue3.Played + 1
                         Else
                             PlayersLadder(x).TableValue4.Played = PlayersLadder(x).TableValue4.Played + 1
@@ -1165,11 +1165,11 @@ BuyInRec:
                     End If
                     If PlayersLadder(x).Name = Seat6 Then
                         Seat6Boolean = False
-                        If BuyInValue = 10 Then
+                        If BuyInValue = TableDollar1 Then
                             PlayersLadder(x).TableValue1.Played = PlayersLadder(x).TableValue1.Played + 1
-                        ElseIf BuyInValue = 30 Then
+                        ElseIf BuyInValue = TableDollar2 Then
                             PlayersLadder(x).TableValue2.Played = PlayersLadder(x).TableValue2.Played + 1
-                        ElseIf BuyInValue = 50 Then
+                        ElseIf BuyInValue = TableDollar3 Then
                             PlayersLadder(x).TableValue3.Played = PlayersLadder(x).TableValue3.Played + 1
                         Else
                             PlayersLadder(x).TableValue4.Played = PlayersLadder(x).TableValue4.Played + 1
@@ -1177,11 +1177,11 @@ BuyInRec:
                     End If
                     If PlayersLadder(x).Name = Seat7 Then
                         Seat7Boolean = False
-                        If BuyInValue = 10 Then
+                        If BuyInValue = TableDollar1 Then
                             PlayersLadder(x).TableValue1.Played = PlayersLadder(x).TableValue1.Played + 1
-                        ElseIf BuyInValue = 30 Then
+                        ElseIf BuyInValue = TableDollar2 Then
                             PlayersLadder(x).TableValue2.Played = PlayersLadder(x).TableValue2.Played + 1
-                        ElseIf BuyInValue = 50 Then
+                        ElseIf BuyInValue = TableDollar3 Then
                             PlayersLadder(x).TableValue3.Played = PlayersLadder(x).TableValue3.Played + 1
                         Else
                             PlayersLadder(x).TableValue4.Played = PlayersLadder(x).TableValue4.Played + 1
@@ -1189,11 +1189,11 @@ BuyInRec:
                     End If
                     If PlayersLadder(x).Name = Seat8 Then
                         Seat8Boolean = False
-                        If BuyInValue = 10 Then
+                        If BuyInValue = TableDollar1 Then
                             PlayersLadder(x).TableValue1.Played = PlayersLadder(x).TableValue1.Played + 1
-                        ElseIf BuyInValue = 30 Then
+                        ElseIf BuyInValue = TableDollar2 Then
                             PlayersLadder(x).TableValue2.Played = PlayersLadder(x).TableValue2.Played + 1
-                        ElseIf BuyInValue = 50 Then
+                        ElseIf BuyInValue = TableDollar3 Then
                             PlayersLadder(x).TableValue3.Played = PlayersLadder(x).TableValue3.Played + 1
                         Else
                             PlayersLadder(x).TableValue4.Played = PlayersLadder(x).TableValue4.Played + 1
@@ -1206,11 +1206,11 @@ BuyInRec:
             ' so the increment leaves 1.
             If Seat1Boolean Then
                 PlayersLadder(NoOfPlayers).Name = Seat1
-                If BuyInValue = 10 Then
+                If BuyInValue = TableDollar1 Then
                     PlayersLadder(NoOfPlayers).TableValue1.Played = PlayersLadder(NoOfPlayers).TableValue1.Played + 1
-                ElseIf BuyInValue = 30 Then
+                ElseIf BuyInValue = TableDollar2 Then
                     PlayersLadder(NoOfPlayers).TableValue2.Played = PlayersLadder(NoOfPlayers).TableValue2.Played + 1
-                ElseIf BuyInValue = 50 Then
+                ElseIf BuyInValue = TableDollar3 Then
                     PlayersLadder(NoOfPlayers).TableValue3.Played = PlayersLadder(NoOfPlayers).TableValue3.Played + 1
                 Else
                     PlayersLadder(NoOfPlayers).TableValue4.Played = PlayersLadder(NoOfPlayers).TableValue4.Played + 1
@@ -1219,11 +1219,11 @@ BuyInRec:
             End If
             If Seat2Boolean Then
                 PlayersLadder(NoOfPlayers).Name = Seat2
-                If BuyInValue = 10 Then
+                If BuyInValue = TableDollar1 Then
                     PlayersLadder(NoOfPlayers).TableValue1.Played = PlayersLadder(NoOfPlayers).TableValue1.Played + 1
-                ElseIf BuyInValue = 30 Then
+                ElseIf BuyInValue = TableDollar2 Then
                     PlayersLadder(NoOfPlayers).TableValue2.Played = PlayersLadder(NoOfPlayers).TableValue2.Played + 1
-                ElseIf BuyInValue = 50 Then
+                ElseIf BuyInValue = TableDollar3 Then
                     PlayersLadder(NoOfPlayers).TableValue3.Played = PlayersLadder(NoOfPlayers).TableValue3.Played + 1
                 Else
                     PlayersLadder(NoOfPlayers).TableValue4.Played = PlayersLadder(NoOfPlayers).TableValue4.Played + 1
@@ -1232,11 +1232,11 @@ BuyInRec:
             End If
             If Seat3Boolean Then
                 PlayersLadder(NoOfPlayers).Name = Seat3
-                If BuyInValue = 10 Then
+                If BuyInValue = TableDollar1 Then
                     PlayersLadder(NoOfPlayers).TableValue1.Played = PlayersLadder(NoOfPlayers).TableValue1.Played + 1
-                ElseIf BuyInValue = 30 Then
+                ElseIf BuyInValue = TableDollar2 Then
                     PlayersLadder(NoOfPlayers).TableValue2.Played = PlayersLadder(NoOfPlayers).TableValue2.Played + 1
-                ElseIf BuyInValue = 50 Then
+                ElseIf BuyInValue = TableDollar3 Then
                     PlayersLadder(NoOfPlayers).TableValue3.Played = PlayersLadder(NoOfPlayers).TableValue3.Played + 1
                 Else
                     PlayersLadder(NoOfPlayers).TableValue4.Played = PlayersLadder(NoOfPlayers).TableValue4.Played + 1
@@ -1245,11 +1245,11 @@ BuyInRec:
             End If
             If Seat4Boolean Then
                 PlayersLadder(NoOfPlayers).Name = Seat4
-                If BuyInValue = 10 Then
+                If BuyInValue = TableDollar1 Then
                     PlayersLadder(NoOfPlayers).TableValue1.Played = PlayersLadder(NoOfPlayers).TableValue1.Played + 1
-                ElseIf BuyInValue = 30 Then
+                ElseIf BuyInValue = TableDollar2 Then
                     PlayersLadder(NoOfPlayers).TableValue2.Played = PlayersLadder(NoOfPlayers).TableValue2.Played + 1
-                ElseIf BuyInValue = 50 Then
+                ElseIf BuyInValue = TableDollar3 Then
                     PlayersLadder(NoOfPlayers).TableValue3.Played = PlayersLadder(NoOfPlayers).TableValue3.Played + 1
                 Else
                     PlayersLadder(NoOfPlayers).TableValue4.Played = PlayersLadder(NoOfPlayers).TableValue4.Played + 1
@@ -1258,11 +1258,11 @@ BuyInRec:
             End If
             If Seat5Boolean Then
                 PlayersLadder(NoOfPlayers).Name = Seat5
-                If BuyInValue = 10 Then
+                If BuyInValue = TableDollar1 Then
                     PlayersLadder(NoOfPlayers).TableValue1.Played = PlayersLadder(NoOfPlayers).TableValue1.Played + 1
-                ElseIf BuyInValue = 30 Then
+                ElseIf BuyInValue = TableDollar2 Then
                     PlayersLadder(NoOfPlayers).TableValue2.Played = PlayersLadder(NoOfPlayers).TableValue2.Played + 1
-                ElseIf BuyInValue = 50 Then
+                ElseIf BuyInValue = TableDollar3 Then
                     PlayersLadder(NoOfPlayers).TableValue3.Played = PlayersLadder(NoOfPlayers).TableValue3.Played + 1
                 Else
                     PlayersLadder(NoOfPlayers).TableValue4.Played = PlayersLadder(NoOfPlayers).TableValue4.Played + 1
@@ -1271,11 +1271,11 @@ BuyInRec:
             End If
             If Seat6Boolean Then
                 PlayersLadder(NoOfPlayers).Name = Seat6
-                If BuyInValue = 10 Then
+                If BuyInValue = TableDollar1 Then
                     PlayersLadder(NoOfPlayers).TableValue1.Played = PlayersLadder(NoOfPlayers).TableValue1.Played + 1
-                ElseIf BuyInValue = 30 Then
+                ElseIf BuyInValue = TableDollar2 Then
                     PlayersLadder(NoOfPlayers).TableValue2.Played = PlayersLadder(NoOfPlayers).TableValue2.Played + 1
-                ElseIf BuyInValue = 50 Then
+                ElseIf BuyInValue = TableDollar3 Then
                     PlayersLadder(NoOfPlayers).TableValue3.Played = PlayersLadder(NoOfPlayers).TableValue3.Played + 1
                 Else
                     PlayersLadder(NoOfPlayers).TableValue4.Played = PlayersLadder(NoOfPlayers).TableValue4.Played + 1
@@ -1284,11 +1284,11 @@ BuyInRec:
             End If
             If Seat7Boolean Then
                 PlayersLadder(NoOfPlayers).Name = Seat7
-                If BuyInValue = 10 Then
+                If BuyInValue = TableDollar1 Then
                     PlayersLadder(NoOfPlayers).TableValue1.Played = PlayersLadder(NoOfPlayers).TableValue1.Played + 1
-                ElseIf BuyInValue = 30 Then
+                ElseIf BuyInValue = TableDollar2 Then
                     PlayersLadder(NoOfPlayers).TableValue2.Played = PlayersLadder(NoOfPlayers).TableValue2.Played + 1
-                ElseIf BuyInValue = 50 Then
+                ElseIf BuyInValue = TableDollar3 Then
                     PlayersLadder(NoOfPlayers).TableValue3.Played = PlayersLadder(NoOfPlayers).TableValue3.Played + 1
                 Else
                     PlayersLadder(NoOfPlayers).TableValue4.Played = PlayersLadder(NoOfPlayers).TableValue4.Played + 1
@@ -1297,11 +1297,11 @@ BuyInRec:
             End If
             If Seat8Boolean Then
                 PlayersLadder(NoOfPlayers).Name = Seat8
-                If BuyInValue = 10 Then
+                If BuyInValue = TableDollar1 Then
                     PlayersLadder(NoOfPlayers).TableValue1.Played = PlayersLadder(NoOfPlayers).TableValue1.Played + 1
-                ElseIf BuyInValue = 30 Then
+                ElseIf BuyInValue = TableDollar2 Then
                     PlayersLadder(NoOfPlayers).TableValue2.Played = PlayersLadder(NoOfPlayers).TableValue2.Played + 1
-                ElseIf BuyInValue = 50 Then
+                ElseIf BuyInValue = TableDollar3 Then
                     PlayersLadder(NoOfPlayers).TableValue3.Played = PlayersLadder(NoOfPlayers).TableValue3.Played + 1
                 Else
                     PlayersLadder(NoOfPlayers).TableValue4.Played = PlayersLadder(NoOfPlayers).TableValue4.Played + 1
@@ -1315,33 +1315,33 @@ BuyInRec:
             Dim l As Integer
             For l = 0 To NoOfPlayers - 1
                 If PlayersLadder(l).Name = FirstPlayer Then
-                    If BuyInValue = 10 Then
+                    If BuyInValue = TableDollar1 Then
                         PlayersLadder(l).TableValue1.No1 = PlayersLadder(l).TableValue1.No1 + 1
-                    ElseIf BuyInValue = 30 Then
+                    ElseIf BuyInValue = TableDollar2 Then
                         PlayersLadder(l).TableValue2.No1 = PlayersLadder(l).TableValue2.No1 + 1
-                    ElseIf BuyInValue = 50 Then
+                    ElseIf BuyInValue = TableDollar3 Then
                         PlayersLadder(l).TableValue3.No1 = PlayersLadder(l).TableValue3.No1 + 1
                     Else
                         PlayersLadder(l).TableValue4.No1 = PlayersLadder(l).TableValue4.No1 + 1
                     End If
                 End If
                 If PlayersLadder(l).Name = SecondPlayer Then
-                    If BuyInValue = 10 Then
+                    If BuyInValue = TableDollar1 Then
                         PlayersLadder(l).TableValue1.No2 = PlayersLadder(l).TableValue1.No2 + 1
-                    ElseIf BuyInValue = 30 Then
+                    ElseIf BuyInValue = TableDollar2 Then
                         PlayersLadder(l).TableValue2.No2 = PlayersLadder(l).TableValue2.No2 + 1
-                    ElseIf BuyInValue = 50 Then
+                    ElseIf BuyInValue = TableDollar3 Then
                         PlayersLadder(l).TableValue3.No2 = PlayersLadder(l).TableValue3.No2 + 1
                     Else
                         PlayersLadder(l).TableValue4.No2 = PlayersLadder(l).TableValue4.No2 + 1
                     End If
                 End If
                 If PlayersLadder(l).Name = ThirdPlayer Then
-                    If BuyInValue = 10 Then
+                    If BuyInValue = TableDollar1 Then
                         PlayersLadder(l).TableValue1.No3 = PlayersLadder(l).TableValue1.No3 + 1
-                    ElseIf BuyInValue = 30 Then
+                    ElseIf BuyInValue = TableDollar2 Then
                         PlayersLadder(l).TableValue2.No3 = PlayersLadder(l).TableValue2.No3 + 1
-                    ElseIf BuyInValue = 50 Then
+                    ElseIf BuyInValue = TableDollar3 Then
                         PlayersLadder(l).TableValue3.No3 = PlayersLadder(l).TableValue3.No3 + 1
                     Else
                         PlayersLadder(l).TableValue4.No3 = PlayersLadder(l).TableValue4.No3 + 1
