@@ -113,8 +113,6 @@ Partial Class Form1
             ' Sized for every player, though only those who played at the selected table are
             ' filled; NoInArray counts the filled slots.
             Dim TempPlayerArray(NoOfPlayers - 1) As String
-            Dim VBTAB As Object
-            VBTAB = Chr(9)
             Dim i As Integer
             'Transfer the players details to the temporary array.
             Dim Temp As String
@@ -138,7 +136,7 @@ Partial Class Form1
                         ' Names are padded with spaces to 15 characters so the key has a fixed
                         ' width; a name of 15 characters or more gets no padding.
                         TempPlayerArray(NoInArray) = TempPlayerArray(NoInArray) & "1" & PlayersLadder(i).Name
-                        Temp = System.Convert.ToString(PlayersLadder(i).Name)
+                        Temp = PlayersLadder(i).Name
                         For x = 0 To 15 - Temp.Length - 1
                             TempPlayerArray(NoInArray) = TempPlayerArray(NoInArray) & " "
                         Next
@@ -172,7 +170,7 @@ Partial Class Form1
                     'Create the alphabetical format
                     If AlphabeticalOrder = 1 Then
                         TempPlayerArray(NoInArray) = TempPlayerArray(NoInArray) & "1" & PlayersLadder(i).Name
-                        Temp = System.Convert.ToString(PlayersLadder(i).Name)
+                        Temp = PlayersLadder(i).Name
                         For x = 0 To 15 - Temp.Length - 1
                             TempPlayerArray(NoInArray) = TempPlayerArray(NoInArray) & " "
                         Next
@@ -202,7 +200,7 @@ Partial Class Form1
                     'Create the alphabetical format
                     If AlphabeticalOrder = 1 Then
                         TempPlayerArray(NoInArray) = TempPlayerArray(NoInArray) & "1" & PlayersLadder(i).Name
-                        Temp = System.Convert.ToString(PlayersLadder(i).Name)
+                        Temp = PlayersLadder(i).Name
                         For x = 0 To 15 - Temp.Length - 1
                             TempPlayerArray(NoInArray) = TempPlayerArray(NoInArray) & " "
                         Next
@@ -232,7 +230,7 @@ Partial Class Form1
                     'Create the alphabetical format
                     If AlphabeticalOrder = 1 Then
                         TempPlayerArray(NoInArray) = TempPlayerArray(NoInArray) & "1" & PlayersLadder(i).Name
-                        Temp = System.Convert.ToString(PlayersLadder(i).Name)
+                        Temp = PlayersLadder(i).Name
                         For x = 0 To 15 - Temp.Length - 1
                             TempPlayerArray(NoInArray) = TempPlayerArray(NoInArray) & " "
                         Next
@@ -263,7 +261,7 @@ Partial Class Form1
                     'Create the alphabetical format
                     If AlphabeticalOrder = 1 Then
                         TempPlayerArray(NoInArray) = TempPlayerArray(NoInArray) & "1" & PlayersLadder(i).Name
-                        Temp = System.Convert.ToString(PlayersLadder(i).Name)
+                        Temp = PlayersLadder(i).Name
                         For x = 0 To 15 - Temp.Length - 1
                             TempPlayerArray(NoInArray) = TempPlayerArray(NoInArray) & " "
                         Next
@@ -315,7 +313,7 @@ Partial Class Form1
                 ' are empty when fewer than NoOfPlayers people played at this table. An empty slot
                 ' has no key digit, so this check skips it without advancing p.
                 Dim Char1 As Char = CChar(TempPlayerArray(x))
-                If CStr(Char1) = "1" Or CStr(Char1) = "2" Or CStr(Char1) = "3" Then
+                If Char1 = "1"c Or Char1 = "2"c Or Char1 = "3"c Then
                     'Find the player's name
                     Temp = TempPlayerArray(x)
                     pos = Temp.IndexOf(",")
@@ -540,7 +538,7 @@ Partial Class Form1
                     If PlayersLadderDisplay(x).TableValue1.Played > 0 Then
                         ' Columns are tab-separated in the order No3, No2, No1, games played,
                         ' dollars, name.
-                        Temp = CStr(System.Convert.ToString(PlayersLadderDisplay(x).TableValue1.No3) + VBTAB + System.Convert.ToString(PlayersLadderDisplay(x).TableValue1.No2) + VBTAB + System.Convert.ToString(PlayersLadderDisplay(x).TableValue1.No1) + VBTAB + System.Convert.ToString(PlayersLadderDisplay(x).TableValue1.Played) + VBTAB + System.Convert.ToString(PlayersLadderDisplay(x).TableValue1.DollarsWon) + VBTAB + PlayersLadderDisplay(x).Name)
+                        Temp = System.Convert.ToString(PlayersLadderDisplay(x).TableValue1.No3) + vbTab + System.Convert.ToString(PlayersLadderDisplay(x).TableValue1.No2) + vbTab + System.Convert.ToString(PlayersLadderDisplay(x).TableValue1.No1) + vbTab + System.Convert.ToString(PlayersLadderDisplay(x).TableValue1.Played) + vbTab + System.Convert.ToString(PlayersLadderDisplay(x).TableValue1.DollarsWon) + vbTab + PlayersLadderDisplay(x).Name
                         DisplayBox.Items.Add(Temp)
                     End If
                 Next
@@ -551,7 +549,7 @@ Partial Class Form1
                 DisplayBox.Items.Clear()
                 For x = NoOfPlayers - 1 To 0 Step -1
                     If PlayersLadderDisplay(x).TableValue2.Played > 0 Then
-                        Temp = CStr(System.Convert.ToString(PlayersLadderDisplay(x).TableValue2.No3) + VBTAB + System.Convert.ToString(PlayersLadderDisplay(x).TableValue2.No2) + VBTAB + System.Convert.ToString(PlayersLadderDisplay(x).TableValue2.No1) + VBTAB + System.Convert.ToString(PlayersLadderDisplay(x).TableValue2.Played) + VBTAB + System.Convert.ToString(PlayersLadderDisplay(x).TableValue2.DollarsWon) + VBTAB + PlayersLadderDisplay(x).Name)
+                        Temp = System.Convert.ToString(PlayersLadderDisplay(x).TableValue2.No3) + vbTab + System.Convert.ToString(PlayersLadderDisplay(x).TableValue2.No2) + vbTab + System.Convert.ToString(PlayersLadderDisplay(x).TableValue2.No1) + vbTab + System.Convert.ToString(PlayersLadderDisplay(x).TableValue2.Played) + vbTab + System.Convert.ToString(PlayersLadderDisplay(x).TableValue2.DollarsWon) + vbTab + PlayersLadderDisplay(x).Name
                         DisplayBox.Items.Add(Temp)
                     End If
                 Next
@@ -562,7 +560,7 @@ Partial Class Form1
                 DisplayBox.Items.Clear()
                 For x = NoOfPlayers - 1 To 0 Step -1
                     If PlayersLadderDisplay(x).TableValue3.Played > 0 Then
-                        Temp = CStr(System.Convert.ToString(PlayersLadderDisplay(x).TableValue3.No3) + VBTAB + System.Convert.ToString(PlayersLadderDisplay(x).TableValue3.No2) + VBTAB + System.Convert.ToString(PlayersLadderDisplay(x).TableValue3.No1) + VBTAB + System.Convert.ToString(PlayersLadderDisplay(x).TableValue3.Played) + VBTAB + System.Convert.ToString(PlayersLadderDisplay(x).TableValue3.DollarsWon) + VBTAB + PlayersLadderDisplay(x).Name)
+                        Temp = System.Convert.ToString(PlayersLadderDisplay(x).TableValue3.No3) + vbTab + System.Convert.ToString(PlayersLadderDisplay(x).TableValue3.No2) + vbTab + System.Convert.ToString(PlayersLadderDisplay(x).TableValue3.No1) + vbTab + System.Convert.ToString(PlayersLadderDisplay(x).TableValue3.Played) + vbTab + System.Convert.ToString(PlayersLadderDisplay(x).TableValue3.DollarsWon) + vbTab + PlayersLadderDisplay(x).Name
                         DisplayBox.Items.Add(Temp)
                     End If
                 Next
@@ -573,7 +571,7 @@ Partial Class Form1
                 DisplayBox.Items.Clear()
                 For x = NoOfPlayers - 1 To 0 Step -1
                     If PlayersLadderDisplay(x).TableValue4.Played > 0 Then
-                        Temp = CStr(System.Convert.ToString(PlayersLadderDisplay(x).TableValue4.No3) + VBTAB + System.Convert.ToString(PlayersLadderDisplay(x).TableValue4.No2) + VBTAB + System.Convert.ToString(PlayersLadderDisplay(x).TableValue4.No1) + VBTAB + System.Convert.ToString(PlayersLadderDisplay(x).TableValue4.Played) + VBTAB + System.Convert.ToString(PlayersLadderDisplay(x).TableValue4.DollarsWon) + VBTAB + PlayersLadderDisplay(x).Name)
+                        Temp = System.Convert.ToString(PlayersLadderDisplay(x).TableValue4.No3) + vbTab + System.Convert.ToString(PlayersLadderDisplay(x).TableValue4.No2) + vbTab + System.Convert.ToString(PlayersLadderDisplay(x).TableValue4.No1) + vbTab + System.Convert.ToString(PlayersLadderDisplay(x).TableValue4.Played) + vbTab + System.Convert.ToString(PlayersLadderDisplay(x).TableValue4.DollarsWon) + vbTab + PlayersLadderDisplay(x).Name
                         DisplayBox.Items.Add(Temp)
                     End If
                 Next
@@ -584,7 +582,7 @@ Partial Class Form1
                 DisplayBox.Items.Clear()
                 For x = NoOfPlayers - 1 To 0 Step -1
                     If PlayersLadderDisplay(x).TableValueAll.Played > 0 Then
-                        Temp = CStr(System.Convert.ToString(PlayersLadderDisplay(x).TableValueAll.No3) + VBTAB + System.Convert.ToString(PlayersLadderDisplay(x).TableValueAll.No2) + VBTAB + System.Convert.ToString(PlayersLadderDisplay(x).TableValueAll.No1) + VBTAB + System.Convert.ToString(PlayersLadderDisplay(x).TableValueAll.Played) + VBTAB + System.Convert.ToString(PlayersLadderDisplay(x).TableValueAll.DollarsWon) + VBTAB + PlayersLadderDisplay(x).Name)
+                        Temp = System.Convert.ToString(PlayersLadderDisplay(x).TableValueAll.No3) + vbTab + System.Convert.ToString(PlayersLadderDisplay(x).TableValueAll.No2) + vbTab + System.Convert.ToString(PlayersLadderDisplay(x).TableValueAll.No1) + vbTab + System.Convert.ToString(PlayersLadderDisplay(x).TableValueAll.Played) + vbTab + System.Convert.ToString(PlayersLadderDisplay(x).TableValueAll.DollarsWon) + vbTab + PlayersLadderDisplay(x).Name
                         DisplayBox.Items.Add(Temp)
                     End If
                 Next
