@@ -1087,14 +1087,14 @@ BuyInRec:
         If UpdateOk Then
 
             'Check if each seated player is already in the master list.
-            Dim Seat1Boolean As Boolean = True
-            Dim Seat2Boolean As Boolean = True
-            Dim Seat3Boolean As Boolean = True
-            Dim Seat4Boolean As Boolean = True
-            Dim Seat5Boolean As Boolean = True
-            Dim Seat6Boolean As Boolean = True
-            Dim Seat7Boolean As Boolean = True
-            Dim Seat8Boolean As Boolean = True
+            Dim Seat1New As Boolean = True
+            Dim Seat2New As Boolean = True
+            Dim Seat3New As Boolean = True
+            Dim Seat4New As Boolean = True
+            Dim Seat5New As Boolean = True
+            Dim Seat6New As Boolean = True
+            Dim Seat7New As Boolean = True
+            Dim Seat8New As Boolean = True
             ' Reloading from disk re-dimensions PlayersLadder with eight free slots, enough for
             ' all eight seats being new. It also recomputes counts from the file.
             ReadPlayersFile()
@@ -1102,7 +1102,7 @@ BuyInRec:
                 Dim x As Integer
                 For x = 0 To NoOfPlayers - 1
                     If PlayersLadder(x).Name = Seat1 Then
-                        Seat1Boolean = False
+                        Seat1New = False
                         If BuyInValue = TableDollar1 Then
                             PlayersLadder(x).TableValue1.Played = PlayersLadder(x).TableValue1.Played + 1
                         ElseIf BuyInValue = TableDollar2 Then
@@ -1114,7 +1114,7 @@ BuyInRec:
                         End If
                     End If
                     If PlayersLadder(x).Name = Seat2 Then
-                        Seat2Boolean = False
+                        Seat2New = False
                         If BuyInValue = TableDollar1 Then
                             PlayersLadder(x).TableValue1.Played = PlayersLadder(x).TableValue1.Played + 1
                         ElseIf BuyInValue = TableDollar2 Then
@@ -1126,7 +1126,7 @@ BuyInRec:
                         End If
                     End If
                     If PlayersLadder(x).Name = Seat3 Then
-                        Seat3Boolean = False
+                        Seat3New = False
                         If BuyInValue = TableDollar1 Then
                             PlayersLadder(x).TableValue1.Played = PlayersLadder(x).TableValue1.Played + 1
                         ElseIf BuyInValue = TableDollar2 Then
@@ -1138,7 +1138,7 @@ BuyInRec:
                         End If
                     End If
                     If PlayersLadder(x).Name = Seat4 Then
-                        Seat4Boolean = False
+                        Seat4New = False
                         If BuyInValue = TableDollar1 Then
                             PlayersLadder(x).TableValue1.Played = PlayersLadder(x).TableValue1.Played + 1
                         ElseIf BuyInValue = TableDollar2 Then
@@ -1150,7 +1150,7 @@ BuyInRec:
                         End If
                     End If
                     If PlayersLadder(x).Name = Seat5 Then
-                        Seat5Boolean = False
+                        Seat5New = False
                         If BuyInValue = TableDollar1 Then
                             PlayersLadder(x).TableValue1.Played = PlayersLadder(x).TableValue1.Played + 1
                         ElseIf BuyInValue = TableDollar2 Then
@@ -1162,7 +1162,7 @@ BuyInRec:
                         End If
                     End If
                     If PlayersLadder(x).Name = Seat6 Then
-                        Seat6Boolean = False
+                        Seat6New = False
                         If BuyInValue = TableDollar1 Then
                             PlayersLadder(x).TableValue1.Played = PlayersLadder(x).TableValue1.Played + 1
                         ElseIf BuyInValue = TableDollar2 Then
@@ -1174,7 +1174,7 @@ BuyInRec:
                         End If
                     End If
                     If PlayersLadder(x).Name = Seat7 Then
-                        Seat7Boolean = False
+                        Seat7New = False
                         If BuyInValue = TableDollar1 Then
                             PlayersLadder(x).TableValue1.Played = PlayersLadder(x).TableValue1.Played + 1
                         ElseIf BuyInValue = TableDollar2 Then
@@ -1186,7 +1186,7 @@ BuyInRec:
                         End If
                     End If
                     If PlayersLadder(x).Name = Seat8 Then
-                        Seat8Boolean = False
+                        Seat8New = False
                         If BuyInValue = TableDollar1 Then
                             PlayersLadder(x).TableValue1.Played = PlayersLadder(x).TableValue1.Played + 1
                         ElseIf BuyInValue = TableDollar2 Then
@@ -1202,7 +1202,7 @@ BuyInRec:
 
             ' A new player takes the next spare slot, whose counts are still zero from the ReDim,
             ' so the increment leaves 1.
-            If Seat1Boolean Then
+            If Seat1New Then
                 PlayersLadder(NoOfPlayers).Name = Seat1
                 If BuyInValue = TableDollar1 Then
                     PlayersLadder(NoOfPlayers).TableValue1.Played = PlayersLadder(NoOfPlayers).TableValue1.Played + 1
@@ -1215,7 +1215,7 @@ BuyInRec:
                 End If
                 NoOfPlayers = NoOfPlayers + 1
             End If
-            If Seat2Boolean Then
+            If Seat2New Then
                 PlayersLadder(NoOfPlayers).Name = Seat2
                 If BuyInValue = TableDollar1 Then
                     PlayersLadder(NoOfPlayers).TableValue1.Played = PlayersLadder(NoOfPlayers).TableValue1.Played + 1
@@ -1228,7 +1228,7 @@ BuyInRec:
                 End If
                 NoOfPlayers = NoOfPlayers + 1
             End If
-            If Seat3Boolean Then
+            If Seat3New Then
                 PlayersLadder(NoOfPlayers).Name = Seat3
                 If BuyInValue = TableDollar1 Then
                     PlayersLadder(NoOfPlayers).TableValue1.Played = PlayersLadder(NoOfPlayers).TableValue1.Played + 1
@@ -1241,7 +1241,7 @@ BuyInRec:
                 End If
                 NoOfPlayers = NoOfPlayers + 1
             End If
-            If Seat4Boolean Then
+            If Seat4New Then
                 PlayersLadder(NoOfPlayers).Name = Seat4
                 If BuyInValue = TableDollar1 Then
                     PlayersLadder(NoOfPlayers).TableValue1.Played = PlayersLadder(NoOfPlayers).TableValue1.Played + 1
@@ -1254,7 +1254,7 @@ BuyInRec:
                 End If
                 NoOfPlayers = NoOfPlayers + 1
             End If
-            If Seat5Boolean Then
+            If Seat5New Then
                 PlayersLadder(NoOfPlayers).Name = Seat5
                 If BuyInValue = TableDollar1 Then
                     PlayersLadder(NoOfPlayers).TableValue1.Played = PlayersLadder(NoOfPlayers).TableValue1.Played + 1
@@ -1267,7 +1267,7 @@ BuyInRec:
                 End If
                 NoOfPlayers = NoOfPlayers + 1
             End If
-            If Seat6Boolean Then
+            If Seat6New Then
                 PlayersLadder(NoOfPlayers).Name = Seat6
                 If BuyInValue = TableDollar1 Then
                     PlayersLadder(NoOfPlayers).TableValue1.Played = PlayersLadder(NoOfPlayers).TableValue1.Played + 1
@@ -1280,7 +1280,7 @@ BuyInRec:
                 End If
                 NoOfPlayers = NoOfPlayers + 1
             End If
-            If Seat7Boolean Then
+            If Seat7New Then
                 PlayersLadder(NoOfPlayers).Name = Seat7
                 If BuyInValue = TableDollar1 Then
                     PlayersLadder(NoOfPlayers).TableValue1.Played = PlayersLadder(NoOfPlayers).TableValue1.Played + 1
@@ -1293,7 +1293,7 @@ BuyInRec:
                 End If
                 NoOfPlayers = NoOfPlayers + 1
             End If
-            If Seat8Boolean Then
+            If Seat8New Then
                 PlayersLadder(NoOfPlayers).Name = Seat8
                 If BuyInValue = TableDollar1 Then
                     PlayersLadder(NoOfPlayers).TableValue1.Played = PlayersLadder(NoOfPlayers).TableValue1.Played + 1
@@ -1369,8 +1369,8 @@ BuyInRec:
                 FileClose(1)
                 ' poker.txt is deleted only after Players.dat is fully written. If writing fails,
                 ' the Catch is reached first and the game file stays.
-                Dim delstring As New System.IO.FileInfo(PokerFileName)
-                delstring.Delete()
+                Dim PokerFile As New System.IO.FileInfo(PokerFileName)
+                PokerFile.Delete()
 
                 'And reload the players file to be displayed.
                 ReadPlayersFile()
