@@ -317,7 +317,6 @@ Partial Class Form1
                     'Find the player's name
                     Temp = TempPlayerArray(x)
                     pos = Temp.IndexOf(",")
-                    Temp = Temp.Remove(pos, Temp.Length - pos)
                     y = pos + 1
                     Temp = TempPlayerArray(x)
                     Temp = Temp.Remove(0, y)
@@ -951,7 +950,6 @@ Partial Class Form1
             ' 4.
             If BuyInValue = TableDollar1 Then
                 TableValue = 1
-                GoTo BuyInRec
             ElseIf BuyInValue = TableDollar2 Then
                 TableValue = 2
             ElseIf BuyInValue = TableDollar3 Then
